@@ -116,15 +116,14 @@ Public Class frmOptions
         '
         ' --- Reset graphoptions
         '
-        Me.txtMinX.Text = -5
-        ' The axis boxes get fixed values here (-5 to 5, step 1), not the stored minimum, maximum
-        ' and unit. Setting Text raises TextChanged, so each value also passes
-        ' Contr_TextBox_Number; "-5" survives because the minus sign is in first position.
-        Me.txtMinY.Text = -5
-        Me.txtMaxX.Text = 5
-        Me.txtMaxY.Text = 5
-        Me.txtUnitX.Text = 1
-        Me.txtUnitY.Text = 1
+        Me.txtMinX.Text = mdlFileInOut.StandardSettings.MinimumX
+        ' Setting Text raises TextChanged, so each value also passes Contr_TextBox_Number; "-5"
+        ' survives because the minus sign is in first position.
+        Me.txtMinY.Text = mdlFileInOut.StandardSettings.MinimumY
+        Me.txtMaxX.Text = mdlFileInOut.StandardSettings.MaximumX
+        Me.txtMaxY.Text = mdlFileInOut.StandardSettings.MaximumY
+        Me.txtUnitX.Text = mdlFileInOut.StandardSettings.UnitX
+        Me.txtUnitY.Text = mdlFileInOut.StandardSettings.UnitY
         Me.chkGridlines.Checked = mdlFileInOut.StandardSettings.Gridlines
         Me.chkLegend.Checked = mdlFileInOut.StandardSettings.Legend
         '

@@ -356,9 +356,8 @@ Module mdlCheckFormula
                                 ErrPos = i
                                 Exit Sub
                             Case "-" 'special case -, but invalid input like 2--3
-                                ' Here a sign "-" fails only when another "-" comes after it.
-                                ' There is no separate test for two "-" at the start of the body.
-                                If Input(i + 2) = "-" Then
+                                ' As in Check_Formula, with index 5 for the start of the body.
+                                If (i = 5 And TestString = "-") Or Input(i + 2) = "-" Then
                                     SynErr = True
                                     ErrPos = i
                                     Exit Sub

@@ -11,16 +11,16 @@ Module mdlFileInOut
 
     ''' <summary>
     ''' ComputeRoots fills these with ReDim Preserve from index 0, and only when it finds a
-    ''' crossing.
+    ''' crossing. They start as one NaN element, which means none.
     ''' </summary>
-    Public RootX(0) As Single
-    Public RootY(0) As Single
+    Public RootX() As Single = {Single.NaN}
+    Public RootY() As Single = {Single.NaN}
     ''' <summary>
     ''' Compute_Extremas resizes ExtremaX, ExtremaY and ExtremaTyp together, so the three always
     ''' have the same length.
     ''' </summary>
-    Public ExtremaX(0) As Single
-    Public ExtremaY(0) As Single
+    Public ExtremaX() As Single = {Single.NaN}
+    Public ExtremaY() As Single = {Single.NaN}
     Public ExtremaTyp(0) As String
 
     ''' <summary>

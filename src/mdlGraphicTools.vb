@@ -56,6 +56,8 @@ Module mdlGraphicTools
             Next t
             tmpFormel(t1) = ""
             tempString = Mid(Funct, 6)
+            ' Evaluate_Formula only ever sets the flag, so it is cleared before each evaluation.
+            boolError = False
             Evaluate_Formula(tmpFormel, t1, temp, boolError)
             If boolError = False And Not Double.IsNaN(temp) And Not Double.IsInfinity(temp) Then
                 x0 = temp
@@ -143,6 +145,8 @@ Module mdlGraphicTools
             Next
             tmpFormel(t1) = ""
             TempString = Mid(Funct, 6)
+            ' Evaluate_Formula only ever sets the flag, so it is cleared before each evaluation.
+            boolError = False
             Evaluate_Formula(tmpFormel, t1, temp, boolError)
             If boolError = False And Not Double.IsNaN(temp) And Not Double.IsInfinity(temp) Then
                 y2 = temp
@@ -158,6 +162,7 @@ Module mdlGraphicTools
                     Next t
                     tmpFormel(t1) = ""
                     TempString = Mid(Funct, 6)
+                    boolError = False
                     Evaluate_Formula(tmpFormel, t1, temp, boolError)
                     If boolError = False And Not Double.IsNaN(temp) And Not Double.IsInfinity(temp) Then
                         y0 = temp
