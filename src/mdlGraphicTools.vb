@@ -162,7 +162,6 @@ Module mdlGraphicTools
                     Next t
                     tmpFormel(t1) = ""
                     TempString = Mid(Funct, 6)
-                    boolError = False
                     Evaluate_Formula(tmpFormel, t1, temp, boolError)
                     If boolError = False And Not Double.IsNaN(temp) And Not Double.IsInfinity(temp) Then
                         y0 = temp
