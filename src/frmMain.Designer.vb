@@ -74,23 +74,23 @@ Partial Class frmMain
         '
         Me.cmdDraw.Location = New System.Drawing.Point(8, 476)
         Me.cmdDraw.Name = "cmdDraw"
-        Me.cmdDraw.Size = New System.Drawing.Size(96, 24)
+        Me.cmdDraw.Size = New System.Drawing.Size(80, 24)
         Me.cmdDraw.TabIndex = 4
         Me.cmdDraw.Text = "&Draw"
         '
         'cmdGraphicTools
         '
-        Me.cmdGraphicTools.Location = New System.Drawing.Point(108, 476)
+        Me.cmdGraphicTools.Location = New System.Drawing.Point(92, 476)
         Me.cmdGraphicTools.Name = "cmdGraphicTools"
-        Me.cmdGraphicTools.Size = New System.Drawing.Size(96, 24)
+        Me.cmdGraphicTools.Size = New System.Drawing.Size(128, 24)
         Me.cmdGraphicTools.TabIndex = 5
         Me.cmdGraphicTools.Text = "&Graphic Tools"
         '
         'cmdOptions
         '
-        Me.cmdOptions.Location = New System.Drawing.Point(208, 476)
+        Me.cmdOptions.Location = New System.Drawing.Point(224, 476)
         Me.cmdOptions.Name = "cmdOptions"
-        Me.cmdOptions.Size = New System.Drawing.Size(96, 24)
+        Me.cmdOptions.Size = New System.Drawing.Size(80, 24)
         Me.cmdOptions.TabIndex = 6
         Me.cmdOptions.Text = "&Options"
         '

@@ -12,7 +12,14 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
-        ' The window's first paint is let through first, so that it does not wipe the graph.
+        Redraw()
+    End Sub
+
+    ''' <summary>
+    ''' Draw_Graphic's drawing is not kept, so the paints that are waiting (the window's first, or
+    ''' where a dialog closed) are let through first, so that they do not wipe the graph.
+    ''' </summary>
+    Private Sub Redraw()
         Application.DoEvents()
         Draw_Graphic(picGraphic, chkFunctions)
     End Sub
@@ -85,7 +92,7 @@ Public Class frmMain
             If Not SynErr Then
                 chkFunctions.Items.Add(strInput, True)
                 txtInput.Clear()
-                Draw_Graphic(picGraphic, chkFunctions)
+                Redraw()
                 Exit Sub
             End If
         Else
@@ -113,12 +120,12 @@ Public Class frmMain
     Private Sub chkFunctions_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles chkFunctions.KeyDown
         If e.KeyCode = Keys.Delete And chkFunctions.SelectedIndex > -1 Then
             chkFunctions.Items.RemoveAt(chkFunctions.SelectedIndex)
-            Draw_Graphic(picGraphic, chkFunctions)
+            Redraw()
         End If
     End Sub
 
     Private Sub cmdDraw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDraw.Click
-        Draw_Graphic(picGraphic, chkFunctions)
+        Redraw()
     End Sub
 
     ''' <summary>
@@ -131,7 +138,7 @@ Public Class frmMain
             frmTools.lstFunctions.Items.Add(strFunction)
         Next
         frmTools.ShowDialog(Me)
-        Draw_Graphic(picGraphic, chkFunctions)
+        Redraw()
     End Sub
 
     ''' <summary>
@@ -141,7 +148,7 @@ Public Class frmMain
         Dim frmOpt As New frmOptions
         frmOpt.ShowDialog(Me)
         Take_Settings()
-        Draw_Graphic(picGraphic, chkFunctions)
+        Redraw()
         Write_StandardSettings()
     End Sub
 
