@@ -68,6 +68,7 @@ Public Class frmMain
         Dim strInput As String = txtInput.Text
         Dim Formel() As String
         Dim InpCount, ErrPos, i As Integer
+        ' Fresh on each call, so SynErr and MathErr start cleared.
         Dim SynErr, MathErr As Boolean
         Dim Result As Double
 
@@ -79,8 +80,6 @@ Public Class frmMain
             Formel(i - 1) = Mid(strInput, i, 1)
         Next
         Formel(InpCount) = ""
-        SynErr = False
-        MathErr = False
 
         If strInput.StartsWith("y(x)") Then
             ' Draw_Graphic has five trace colours, one for each function.
