@@ -58,6 +58,7 @@ Public Class frmMain
                 MsgBox(strDeutsch, MsgBoxStyle.OkOnly, MsgTitle)
             Case Else
         End Select
+        txtInput.Focus()
     End Sub
 
     ''' <summary>
@@ -72,6 +73,9 @@ Public Class frmMain
         Dim SynErr, MathErr As Boolean
         Dim Result As Double
 
+        ' Under Mono, Enter makes the AcceptButton the active control, so the input box takes
+        ' the keyboard back for the next formula.
+        txtInput.Focus()
         InpCount = Len(strInput)
         If InpCount = 0 Then Exit Sub
         ' One character per element and a closing "", as Draw_Graphic builds its array.
@@ -109,7 +113,6 @@ Public Class frmMain
         End If
 
         Show_Message("Syntax error at position " & ErrPos + 1 & "!", "Syntaxfehler an Position " & ErrPos + 1 & "!")
-        txtInput.Focus()
         txtInput.SelectionStart = ErrPos
     End Sub
 

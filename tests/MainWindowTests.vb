@@ -14,6 +14,18 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub Input_Box_Keeps_The_Keyboard_After_Enter()
+        Using frm = Open_Main()
+            frm.txtInput.Text = "5*5"
+            frm.txtInput.Focus()
+            ' Enter as the form handles it: it presses the AcceptButton.
+            GetType(Form).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {Keys.Enter})
+            Assert.Equal({"5*5 = 25"}, frm.lstResults.Items.Cast(Of String))
+            Assert.Same(frm.txtInput, frm.ActiveControl)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Function_Lands_Checked_And_Delete_Removes_It()
         Using frm = Open_Main()
             Enter_Input(frm, "y(x)=x^2-1")
