@@ -284,6 +284,11 @@ Module mdlEvalFormula
             Form_Part = VecInp(v)
             If Form_Part = "^" Then
                 ' Powers are folded left to right: 2^3^2 gives (2^3)^2 = 64.
+                ' A "-" right after "^" belongs to the exponent: 2^-3 gives 0.125.
+                If VecInp(v + 1) = "-" Then
+                    VecInp(v + 2) = CStr(-CDbl(VecInp(v + 2)))
+                    v = v + 1
+                End If
                 Vec_Operatoren(z - 1) = CStr(Vec_Operatoren(z - 1) ^ CDbl(VecInp(v + 1)))
                 v = v + 2
             Else

@@ -18,6 +18,7 @@ Public Class FormulaTests
     <InlineData("10-3-2", 5)>
     <InlineData("8/2*4", 16)>
     <InlineData("2^3^2", 64)>
+    <InlineData("2^-3", 0.125)>
     <InlineData("2*(3+(4-1))", 12)>
     <InlineData("-2*-3", 6)>
     <InlineData("sqrt(16)+e^(0)", 5)>
