@@ -341,12 +341,12 @@ Public Class frmOptions
         Me.Contr_TextBox_Number(Me.txtMinX)
     End Sub
     '
-    ' --- If X-Min textbox is empty on losing focus, set value to zero
+    ' --- If X-Min textbox holds no number on losing focus, set value to zero
     '
     Private Sub txtMinX_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinX.LostFocus
         ' Writing "0" raises TextChanged again and passes the filter. This keeps the box from
-        ' being left empty when OK converts it to Single.
-        If Me.txtMinX.Text = "" Then Me.txtMinX.Text = "0"
+        ' being left empty, or with a lone "-" or ".", when OK converts it to Single.
+        If Not IsNumeric(Me.txtMinX.Text) Then Me.txtMinX.Text = "0"
     End Sub
     '
     ' --- If enter pressed in X-Min textbox jump to X-Max textbox
@@ -362,10 +362,10 @@ Public Class frmOptions
         Me.Contr_TextBox_Number(Me.txtMinY)
     End Sub
     '
-    ' --- If Y-Min textbox is empty on losing focus, set value to zero
+    ' --- If Y-Min textbox holds no number on losing focus, set value to zero
     '
     Private Sub txtMinY_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMinY.LostFocus
-        If Me.txtMinY.Text = "" Then Me.txtMinY.Text = "0"
+        If Not IsNumeric(Me.txtMinY.Text) Then Me.txtMinY.Text = "0"
     End Sub
     '
     ' --- If enter pressed in Y-Min textbox jump to Y-Max textbox
@@ -380,10 +380,10 @@ Public Class frmOptions
         Me.Contr_TextBox_Number(Me.txtMaxX)
     End Sub
     '
-    ' --- If X-Max textbox is empty on losing focus, set value to zero
+    ' --- If X-Max textbox holds no number on losing focus, set value to zero
     '
     Private Sub txtMaxX_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaxX.LostFocus
-        If Me.txtMaxX.Text = "" Then Me.txtMaxX.Text = "0"
+        If Not IsNumeric(Me.txtMaxX.Text) Then Me.txtMaxX.Text = "0"
     End Sub
     '
     ' --- If enter pressed in X-Max textbox jump to X-Unit textbox
@@ -398,10 +398,10 @@ Public Class frmOptions
         Me.Contr_TextBox_Number(Me.txtMaxY)
     End Sub
     '
-    ' --- If Y-Max textbox is empty on losing focus, set value to zero
+    ' --- If Y-Max textbox holds no number on losing focus, set value to zero
     '
     Private Sub txtMaxY_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMaxY.LostFocus
-        If Me.txtMaxY.Text = "" Then Me.txtMaxY.Text = "0"
+        If Not IsNumeric(Me.txtMaxY.Text) Then Me.txtMaxY.Text = "0"
     End Sub
     '
     ' --- If enter pressed in Y-Max textbox jump to Y-Unit textbox
@@ -416,10 +416,10 @@ Public Class frmOptions
         Me.Contr_TextBox_Number(Me.txtUnitX)
     End Sub
     '
-    ' --- If X-Unit textbox is empty on losing focus, set value to zero
+    ' --- If X-Unit textbox holds no number on losing focus, set value to zero
     '
     Private Sub txtUnitX_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUnitX.LostFocus
-        If Me.txtUnitX.Text = "" Then Me.txtUnitX.Text = "0"
+        If Not IsNumeric(Me.txtUnitX.Text) Then Me.txtUnitX.Text = "0"
     End Sub
     '
     ' --- If enter pressed in X-Unit textbox jump to Y-Min textbox
@@ -434,10 +434,10 @@ Public Class frmOptions
         Me.Contr_TextBox_Number(Me.txtUnitY)
     End Sub
     '
-    ' --- If Y-Unit textbox is empty on losing focus, set value to zero
+    ' --- If Y-Unit textbox holds no number on losing focus, set value to zero
     '
     Private Sub txtUnitY_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUnitY.LostFocus
-        If Me.txtUnitY.Text = "" Then Me.txtUnitY.Text = "0"
+        If Not IsNumeric(Me.txtUnitY.Text) Then Me.txtUnitY.Text = "0"
     End Sub
     '
     ' --- If enter pressed in Y-Unit textbox jump to OK button

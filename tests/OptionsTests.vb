@@ -62,6 +62,12 @@ Public Class OptionsTests
             opt.txtUnitX.Text = "-2"
             Assert.Equal("-1.53", opt.txtMinX.Text)
             Assert.Equal("2", opt.txtUnitX.Text)
+            ' A lone minus left in a box becomes 0 when the box loses the focus, as OK takes it.
+            opt.tabOptions.SelectedIndex = 1
+            opt.txtMinX.Focus()
+            opt.txtMinX.Text = "-"
+            opt.cmdOK.Focus()
+            Assert.Equal("0", opt.txtMinX.Text)
         End Using
     End Sub
 
