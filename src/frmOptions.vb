@@ -170,7 +170,7 @@ Public Class frmOptions
             '
             ' --- Check if X-Min is smaller than X-Max
             '
-            If CType(Me.txtMinX.Text, Single) > CType(Me.txtMaxX.Text, Single) Then
+            If CType(Me.txtMinX.Text, Single) >= CType(Me.txtMaxX.Text, Single) Then
                 '
                 Select Case mdlFileInOut.StandardSettings.Language
                     Case "English"
@@ -189,7 +189,7 @@ Public Class frmOptions
             '
             ' --- Check if Y-Min is smaller than Y-Max
             '
-            If CType(Me.txtMinY.Text, Single) > CType(Me.txtMaxY.Text, Single) Then
+            If CType(Me.txtMinY.Text, Single) >= CType(Me.txtMaxY.Text, Single) Then
                 '
                 Select Case mdlFileInOut.StandardSettings.Language
                     Case "English"
