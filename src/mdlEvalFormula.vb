@@ -312,7 +312,7 @@ Module mdlEvalFormula
             If VecInp(v) = "-" Then
                 If v = 0 Then
                     ReDim Preserve Vec_Operatoren(z)
-                    Vec_Operatoren(z) = CStr(-1 * CSng(VecInp(v + 1)))
+                    Vec_Operatoren(z) = CStr(-1 * CDbl(VecInp(v + 1)))
                     v = v + 2
                     z = z + 1
                 ElseIf IsNumeric(VecInp(v - 1)) Then
@@ -322,9 +322,9 @@ Module mdlEvalFormula
                     z = z + 1
                 Else
                     ReDim Preserve Vec_Operatoren(z)
-                    If CSng(VecInp(v + 1)) >= 0 Then
+                    If CDbl(VecInp(v + 1)) >= 0 Then
                         Vec_Operatoren(z) = "-" & VecInp(v + 1)
-                    Else : Vec_Operatoren(z) = CStr(-1 * CSng(VecInp(v + 1)))
+                    Else : Vec_Operatoren(z) = CStr(-1 * CDbl(VecInp(v + 1)))
                     End If
 
                     v = v + 2

@@ -21,6 +21,7 @@ Public Class FormulaTests
     <InlineData("2^-3", 0.125)>
     <InlineData("2*(3+(4-1))", 12)>
     <InlineData("-2*-3", 6)>
+    <InlineData("-PI", -3.1415926535898)>
     <InlineData("sqrt(16)+e^(0)", 5)>
     Public Sub Formula_Is_Evaluated_By_The_Rules(ByVal strFormula As String, ByVal Expected As Double)
         Dim MathErr As Boolean
