@@ -76,7 +76,9 @@ Module mdlGraphicTools
                         y0 = x0
                     End If
                 Else
-                    If x0 <= 0 Then
+                    ' A NaN left value, where an undefined stretch ends, is no sign change, so
+                    ' no root is recorded there.
+                    If x0 <= 0 And Not Single.IsNaN(y0) Then
                         ReDim Preserve RootX(z), RootY(z)
                         RootX(z) = x1
                         RootY(z) = y0

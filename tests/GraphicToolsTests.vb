@@ -45,6 +45,8 @@ Public Class GraphicToolsTests
     Public Sub Points_After_A_Math_Error_Still_Count()
         ComputeRoots("y(x)=sqrt(x)-1")
         Assert.Contains(RootX, Function(x) x > 0.99 And x < 1.01)
+        ' No root where the undefined stretch of x < 0 ends.
+        Assert.DoesNotContain(RootY, Function(y) Single.IsNaN(y))
         Compute_Extremas("y(x)=sqrt(x)*(2-x)")
         Assert.Contains(ExtremaX, Function(x) x > 0.6 And x < 0.7)
     End Sub
