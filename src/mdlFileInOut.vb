@@ -251,8 +251,8 @@ Module mdlFileInOut
                     ' An empty entry written here would stop ReadIn_Data at that line.
                     oWriter.WriteLine(List.Items.Item(i))
                 Next
-                oWriter.Close()
             End If
+            oWriter.Close()
 
             FilName = HomePfad & "Functions.sc"
 
@@ -263,8 +263,8 @@ Module mdlFileInOut
                 For i = 0 To ChList.Items.Count - 1
                     vWriter.WriteLine(ChList.Items.Item(i))
                 Next
-                vWriter.Close()
             End If
+            vWriter.Close()
 
         Catch e As Exception
         End Try

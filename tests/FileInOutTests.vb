@@ -32,6 +32,8 @@ Public Class FileInOutTests
     Public Sub Results_And_Functions_Come_Back_Checked()
         Dim Functions As New CheckedListBox
         Dim Results As New ListBox
+        ' A save of empty lists first: it must leave both files closed for the next save.
+        Write_Data(Functions, Results)
         Results.Items.AddRange({"2+3*4 = 14", "1+1 = 2"})
         Functions.Items.Add("y(x)=x^2", False)
         Write_Data(Functions, Results)
