@@ -59,6 +59,12 @@ Module mdlCheckFormula
                     Else
                         If TestString = LocalFormat.NumberDecimalSeparator Then
                             PointOcc = True
+                            ' A separator with no digit after it, nor a "0" before it, is no number.
+                            If Not (Input(i + 1) Like "#") And (i = 0 OrElse Input(i - 1) <> "0") Then
+                                SynErr = True
+                                ErrPos = i
+                                Exit Sub
+                            End If
                         Else
                             PointOcc = False
                         End If
@@ -291,6 +297,12 @@ Module mdlCheckFormula
                     Else
                         If TestString = LocalFormat.NumberDecimalSeparator Then
                             PointOcc = True
+                            ' A separator with no digit after it, nor a "0" before it, is no number.
+                            If Not (Input(i + 1) Like "#") And (i = 0 OrElse Input(i - 1) <> "0") Then
+                                SynErr = True
+                                ErrPos = i
+                                Exit Sub
+                            End If
                         Else
                             PointOcc = False
                         End If

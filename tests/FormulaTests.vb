@@ -50,6 +50,7 @@ Public Class FormulaTests
     <InlineData("(2", 2)>
     <InlineData("(2))", 3)>
     <InlineData("2.4.3", 3)>
+    <InlineData("2+.", 2)>
     <InlineData("05", 0)>
     <InlineData("--5", 0)>
     <InlineData("2)(3", 1)>
@@ -69,6 +70,7 @@ Public Class FormulaTests
     <InlineData("y(x)=--x", 5)>
     <InlineData("y(x)=xx", 5)>
     <InlineData("y(x)=(x", 7)>
+    <InlineData("y(x)=x+.", 7)>
     Public Sub Function_Is_Checked(ByVal strFunction As String, ByVal Expected As Integer)
         Dim SynErr As Boolean
         Dim ErrPos As Integer = -1
