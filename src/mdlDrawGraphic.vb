@@ -90,10 +90,10 @@ Module mdlDrawGraphic
         If StandardSettings.Gridlines = True Then
             Pos_X = 0
             i = 0
-            While Pos_X <= 140 - aTrans - bTrans
+            While Pos_X <= 140 - aTrans - bTrans And Unit_X > 0
                 ' Lines start at X_Min and repeat every Unit_X, so they fall on zero only when
-                ' X_Min is a multiple of Unit_X. Unit_X must be positive, otherwise Pos_X never
-                ' passes the width and the loop does not end.
+                ' X_Min is a multiple of Unit_X. A unit of 0, which Options lets through, draws
+                ' none, since Pos_X would never pass the width.
                 Pos_X = (i * Unit_X) / (X_Max - X_Min) * (140 - aTrans - bTrans)
                 If Pos_X <= 140 - aTrans - bTrans Then
                     g.DrawLine(pPen, aTrans + Pos_X, cTrans, aTrans + Pos_X, 100 - dTrans)
@@ -110,9 +110,9 @@ Module mdlDrawGraphic
 
             Pos_Y = 0
             i = 0
-            While Pos_Y <= 100 - cTrans - dTrans
-                ' Lines start at Y_Max and go down every Unit_Y. Unit_Y must be positive for the
-                ' same reason as Unit_X.
+            While Pos_Y <= 100 - cTrans - dTrans And Unit_Y > 0
+                ' Lines start at Y_Max and go down every Unit_Y, none for a unit of 0 as for
+                ' Unit_X.
                 Pos_Y = (i * Unit_Y) / (Y_Max - Y_Min) * (100 - cTrans - dTrans)
                 If Pos_Y <= 100 - cTrans - dTrans Then
                     g.DrawLine(pPen, aTrans, cTrans + Pos_Y, 140 - bTrans, cTrans + Pos_Y)
@@ -128,7 +128,7 @@ Module mdlDrawGraphic
         Else
             Pos_X = 0
             i = 0
-            While Pos_X <= 140 - aTrans - bTrans
+            While Pos_X <= 140 - aTrans - bTrans And Unit_X > 0
 
                 Pos_X = (i * Unit_X) / (X_Max - X_Min) * (140 - aTrans - bTrans)
 
@@ -152,7 +152,7 @@ Module mdlDrawGraphic
 
             Pos_Y = 0
             i = 0
-            While Pos_Y <= 100 - cTrans - dTrans
+            While Pos_Y <= 100 - cTrans - dTrans And Unit_Y > 0
                 Pos_Y = (i * Unit_Y) / (Y_Max - Y_Min) * (100 - cTrans - dTrans)
                 If Pos_Y <= 100 - cTrans - dTrans Then
 

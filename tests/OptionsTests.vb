@@ -13,6 +13,8 @@ Public Class OptionsTests
                                           Dim opt = DirectCast(dialog, frmOptions)
                                           opt.pnlIOBackColor.BackColor = Color.Yellow
                                           opt.txtMaxX.Text = "10"
+                                          ' A unit of 0, as a cleared box leaves it: the graph is drawn without hanging.
+                                          opt.txtUnitX.Text = "0"
                                           opt.cmbLanguage.Text = "Deutsch"
                                           opt.cmdOK.PerformClick()
                                       End Sub,
@@ -24,6 +26,7 @@ Public Class OptionsTests
         StandardSettings.MaximumX = "5"
         ReadIn_StandardSettings()
         Assert.Equal("10", StandardSettings.MaximumX)
+        Assert.Equal("0", StandardSettings.UnitX)
         Assert.Equal("Deutsch", StandardSettings.Language)
     End Sub
 
