@@ -210,6 +210,7 @@ Module mdlDrawGraphic
             ' would find no "x" left to replace.
             Value = Mid$(List.CheckedItems(a), 6)
 
+            value_is_invalid = False
             Call Evaluate_Formula(Test_Formula, Formula_Length, Calculate_Value, value_is_invalid)
 
             ' This is the start point at X_Min. An invalid result becomes NaN, so the first
