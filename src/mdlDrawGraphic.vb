@@ -471,5 +471,9 @@ Module mdlDrawGraphic
             Next
         End If
 
+        g.Dispose()
+        pPen.Dispose()
+        Form.Dispose()
+        BackColor.Dispose()
     End Sub
 End Module
