@@ -260,7 +260,7 @@ Module mdlDrawGraphic
 
                         If ff <= (140 - bTrans) And fa >= cTrans And fa <= 100 - dTrans And fc >= cTrans And fc <= (100 - dTrans) Then
                             g.DrawLine(pPen, fb, fa, ff, fc)
-                        ElseIf fa >= cTrans And fa <= 100 - dTrans And fc < cTrans Then
+                        ElseIf ff <= (140 - bTrans) And fa >= cTrans And fa <= 100 - dTrans And fc < cTrans Then
 
 
                             ' The segment leaves through the top edge, so it is cut where y equals
@@ -271,7 +271,7 @@ Module mdlDrawGraphic
                             fc = cTrans
                             g.DrawLine(pPen, fb, fa, ff, fc)
 
-                        ElseIf fa >= cTrans And fa <= 100 - dTrans And fc > (100 - dTrans) Then
+                        ElseIf ff <= (140 - bTrans) And fa >= cTrans And fa <= 100 - dTrans And fc > (100 - dTrans) Then
 
                             ' The segment leaves through the bottom edge, so it is cut where y
                             ' equals 100 - dTrans.
@@ -279,7 +279,7 @@ Module mdlDrawGraphic
                             fc = 100 - dTrans
                             g.DrawLine(pPen, fb, fa, ff, fc)
 
-                        ElseIf fc >= cTrans And fc <= 100 - dTrans And fa < cTrans Then
+                        ElseIf ff <= (140 - bTrans) And fc >= cTrans And fc <= 100 - dTrans And fa < cTrans Then
 
                             ' The segment enters through the top edge, so its start is moved to
                             ' where y equals cTrans.
@@ -287,7 +287,7 @@ Module mdlDrawGraphic
                             fa = cTrans
                             g.DrawLine(pPen, fb, fa, ff, fc)
 
-                        ElseIf fc >= cTrans And fc <= 100 - dTrans And fa > 100 - dTrans Then
+                        ElseIf ff <= (140 - bTrans) And fc >= cTrans And fc <= 100 - dTrans And fa > 100 - dTrans Then
 
                             ' The segment enters through the bottom edge, so its start is moved to
                             ' where y equals 100 - dTrans.
