@@ -96,7 +96,7 @@ Module mdlGraphicTools
                 y0 = x0
             End If
             i = i + 1
-        Loop While i <= 5000
+        Loop While i < 5000
 
     End Sub
 
@@ -192,7 +192,7 @@ Module mdlGraphicTools
             x1 = x0
             y1 = y2
             i = i + 1
-        Loop While i <= 5000
+        Loop While i < 5000
 
     End Sub
 
