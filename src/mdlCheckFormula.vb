@@ -259,6 +259,7 @@ Module mdlCheckFormula
         If TestString <> "y(x)=" Then
             SynErr = True
             ErrPos = 0
+            Exit Sub
         Else
             i = 5
             TestString = Input(i)
