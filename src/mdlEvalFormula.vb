@@ -229,8 +229,8 @@ Module mdlEvalFormula
                     v = v + 2
                     z = z + 1
                 Case "ln"
-                    ' A zero argument is reported as a math error instead of being evaluated.
-                    If CDbl(VecInp(v + 1)) = 0 Then
+                    ' A zero or negative argument is reported as a math error, not evaluated.
+                    If CDbl(VecInp(v + 1)) <= 0 Then
                         MathErr = True
                         Exit Sub
                     End If
