@@ -1,43 +1,43 @@
 Module mdlDrawGraphic
     Public Sub Draw_Graphic(ByRef Pict As PictureBox, ByRef List As CheckedListBox)
-        'x,y Transformation factors
+        'Margins of the plot area
         Dim cTrans, dTrans, aTrans, bTrans As Single
-        'Comma position in axis (None : iPicY-aTrans-dTrans = 0)
-        Dim Comma_X, Comma_Y As Single
+        'Position of the origin in the plot area
+        Dim Origin_X, Origin_Y As Single
         'value description
         Dim Value As String
-        'x range
-        Dim Range_X As Single
+        'x step
+        Dim Step_X As Single
         'x,y max and min
         Dim Y_Max, Y_Min, X_Max, X_Min As Single
         'x,y unit segments
         Dim Unit_X, Unit_Y As Single
 
-        Dim Ephemeral As String = ""
+        Dim Legend_Text As String = ""
 
         'Pen for x,y-axis
         Dim pPen As Pen
         'Interval
         Dim i, a, j, k As Integer
         'Format
-        Dim Form As Font
+        Dim Label_Font As Font
         'Colors for the differnt functions
         Dim FunctionColor(4) As Color
         'Used as pen-strok-color and to fill rectangle
-        Dim BackColor As SolidBrush
+        Dim pBrush As SolidBrush
 
         Dim Test_Formula() As String
         Dim Formula_Length As Integer
         Dim Calculate_Value As Double
         Dim value_is_invalid As Boolean
 
-        Dim pValue, pCalcValue, sValue, sCalcValue, fb, ff, fa, fc As Single
+        Dim Prev_X, Prev_Y, Next_X, Next_Y, fb, ff, fa, fc As Single
 
         Dim Language As String
 
         pPen = New Pen(Color.Black, 0.1)
-        Form = New Font("Microsoft Sans Serif", 2.5)
-        BackColor = New SolidBrush(Color.Black)
+        Label_Font = New Font("Microsoft Sans Serif", 2.5)
+        pBrush = New SolidBrush(Color.Black)
 
         'Graphics is invalidated when a Control is scaled
         Pict.BackColor = StandardSettings.GraphBackColor
@@ -81,12 +81,12 @@ Module mdlDrawGraphic
         Dim Pos_X, Pos_Y As Single
         ' This is the distance from the plot top to y = 0. Example: Y_Min = -5 and Y_Max = 15 give
         ' 15 / 20 * 79 = 59.25. Outside 0..79 the axis lies off the plot and is not drawn.
-        Comma_Y = (Y_Max / (Y_Max - Y_Min)) * (100 - cTrans - dTrans)
-        If Comma_Y >= 0 And Comma_Y <= 100 - cTrans - dTrans Then g.DrawLine(pPen, aTrans, cTrans + Comma_Y, 140 - bTrans, cTrans + Comma_Y)
+        Origin_Y = (Y_Max / (Y_Max - Y_Min)) * (100 - cTrans - dTrans)
+        If Origin_Y >= 0 And Origin_Y <= 100 - cTrans - dTrans Then g.DrawLine(pPen, aTrans, cTrans + Origin_Y, 140 - bTrans, cTrans + Origin_Y)
         ' This is the distance from the plot's left edge to x = 0. X_Min = -10 and X_Max = 10 give
         ' 0.5 * 119 = 59.5.
-        Comma_X = (-1 * X_Min / (X_Max - X_Min)) * (140 - aTrans - bTrans)
-        If Comma_X >= 0 And Comma_X <= 140 - aTrans - bTrans Then g.DrawLine(pPen, aTrans + Comma_X, cTrans, aTrans + Comma_X, 100 - dTrans)
+        Origin_X = (-1 * X_Min / (X_Max - X_Min)) * (140 - aTrans - bTrans)
+        If Origin_X >= 0 And Origin_X <= 140 - aTrans - bTrans Then g.DrawLine(pPen, aTrans + Origin_X, cTrans, aTrans + Origin_X, 100 - dTrans)
         If StandardSettings.Gridlines = True Then
             Pos_X = 0
             i = 0
@@ -100,7 +100,7 @@ Module mdlDrawGraphic
 
                     ' Shifting the label left one unit per character roughly centres it under its
                     ' line.
-                    g.DrawString(CStr(X_Min + (i * Unit_X)), Form, BackColor, aTrans + Pos_X - (CStr(X_Min + (i * Unit_X)).Length * 1), 100 - dTrans + 2)
+                    g.DrawString(CStr(X_Min + (i * Unit_X)), Label_Font, pBrush, aTrans + Pos_X - (CStr(X_Min + (i * Unit_X)).Length * 1), 100 - dTrans + 2)
 
                     i = i + 1
                 Else
@@ -117,7 +117,7 @@ Module mdlDrawGraphic
                 If Pos_Y <= 100 - cTrans - dTrans Then
                     g.DrawLine(pPen, aTrans, cTrans + Pos_Y, 140 - bTrans, cTrans + Pos_Y)
 
-                    g.DrawString(CStr(Y_Max - (i * Unit_Y)), Form, BackColor, aTrans - 9, cTrans + Pos_Y - 2)
+                    g.DrawString(CStr(Y_Max - (i * Unit_Y)), Label_Font, pBrush, aTrans - 9, cTrans + Pos_Y - 2)
 
                     i = i + 1
                 Else
@@ -135,14 +135,14 @@ Module mdlDrawGraphic
                 ' Without gridlines the ticks sit on the x-axis, or on the top or bottom edge when
                 ' the axis lies above or below the plot.
                 If Pos_X <= 140 - aTrans - bTrans Then
-                    If Comma_Y >= 0 And Comma_Y <= 100 - cTrans - dTrans Then
-                        g.DrawLine(pPen, aTrans + Pos_X, cTrans + Comma_Y, aTrans + Pos_X, cTrans + Comma_Y - 1.5F)
-                    ElseIf Comma_Y < 0 Then
+                    If Origin_Y >= 0 And Origin_Y <= 100 - cTrans - dTrans Then
+                        g.DrawLine(pPen, aTrans + Pos_X, cTrans + Origin_Y, aTrans + Pos_X, cTrans + Origin_Y - 1.5F)
+                    ElseIf Origin_Y < 0 Then
                         g.DrawLine(pPen, aTrans + Pos_X, cTrans, aTrans + Pos_X, cTrans + 1.5F)
-                    ElseIf Comma_Y > (100 - cTrans - aTrans) Then
+                    ElseIf Origin_Y > (100 - cTrans - aTrans) Then
                         g.DrawLine(pPen, aTrans + Pos_X, 100 - dTrans, aTrans + Pos_X, 100 - dTrans - 1.5F)
                     End If
-                    g.DrawString(CStr(X_Min + (i * Unit_X)), Form, BackColor, aTrans + Pos_X - (CStr(X_Min + (i * Unit_X)).Length * 1), 100 - dTrans + 2)
+                    g.DrawString(CStr(X_Min + (i * Unit_X)), Label_Font, pBrush, aTrans + Pos_X - (CStr(X_Min + (i * Unit_X)).Length * 1), 100 - dTrans + 2)
 
                     i = i + 1
                 Else
@@ -157,14 +157,14 @@ Module mdlDrawGraphic
                 If Pos_Y <= 100 - cTrans - dTrans Then
 
                     ' Likewise the y ticks sit on the y-axis, or on the left or right edge.
-                    If Comma_X >= 0 And Comma_X <= 140 - aTrans - bTrans Then
-                        g.DrawLine(pPen, aTrans + Comma_X, cTrans + Pos_Y, aTrans + Comma_X + 1.5F, cTrans + Pos_Y)
-                    ElseIf Comma_X < 0 Then
+                    If Origin_X >= 0 And Origin_X <= 140 - aTrans - bTrans Then
+                        g.DrawLine(pPen, aTrans + Origin_X, cTrans + Pos_Y, aTrans + Origin_X + 1.5F, cTrans + Pos_Y)
+                    ElseIf Origin_X < 0 Then
                         g.DrawLine(pPen, aTrans, cTrans + Pos_Y, aTrans + 1.5F, cTrans + Pos_Y)
-                    ElseIf Comma_X > (140 - aTrans - bTrans) Then
+                    ElseIf Origin_X > (140 - aTrans - bTrans) Then
                         g.DrawLine(pPen, 140 - bTrans, cTrans + Pos_Y, 140 - bTrans - 1.5F, cTrans + Pos_Y)
                     End If
-                    g.DrawString(CStr(Y_Max - (i * Unit_Y)), Form, BackColor, aTrans - 9, cTrans + Pos_Y - 2)
+                    g.DrawString(CStr(Y_Max - (i * Unit_Y)), Label_Font, pBrush, aTrans - 9, cTrans + Pos_Y - 2)
                     i = i + 1
                 Else
                     Exit While
@@ -173,13 +173,13 @@ Module mdlDrawGraphic
             End While
         End If
 
-        g.DrawString("Y", Form, BackColor, 2, 30)
+        g.DrawString("Y", Label_Font, pBrush, 2, 30)
         g.DrawLine(pPen, 3.5F, 28, 3.5F, 20)
         g.DrawLine(pPen, 3.5F, 20, 2.75F, 23)
         g.DrawLine(pPen, 3.5F, 20, 4.25F, 23)
 
 
-        g.DrawString("X", Form, BackColor, 93, 92)
+        g.DrawString("X", Label_Font, pBrush, 93, 92)
         g.DrawLine(pPen, 99, 94, 107, 94)
 
         g.DrawLine(pPen, 107, 94, 104, 93.25F)
@@ -187,15 +187,15 @@ Module mdlDrawGraphic
 
         '-------------------------------------------------------------------
 
-        Range_X = (X_Max - X_Min) / 100
+        Step_X = (X_Max - X_Min) / 100
 
         For a = 0 To List.CheckedItems.Count - 1
-            pValue = X_Min
+            Prev_X = X_Min
             ' The first five characters of the item are skipped; only the rest is the formula.
             Value = Mid$(List.CheckedItems(a), 6)
             ' x is put in as a bracketed literal so a negative value stays one operand. The
             ' Decimal conversion keeps the text free of exponent notation.
-            Value = Value.Replace("x", "(" & CDec(pValue) & ")")
+            Value = Value.Replace("x", "(" & CDec(Prev_X) & ")")
 
             For i = 1 To Len(Value)
                 ReDim Preserve Test_Formula(i)
@@ -216,15 +216,15 @@ Module mdlDrawGraphic
             ' This is the start point at X_Min. An invalid result becomes NaN, so the first
             ' segment is skipped.
             If value_is_invalid = False And Double.IsNaN(Calculate_Value) = False And Double.IsInfinity(Calculate_Value) = False Then
-                sCalcValue = Calculate_Value
+                Prev_Y = Calculate_Value
             Else
-                sCalcValue = Single.NaN
+                Prev_Y = Single.NaN
             End If
 
             'on screen
             For i = 0 To 100
-                sValue = pValue + Range_X
-                Value = Value.Replace("x", "(" & CDec(sValue) & ")")
+                Next_X = Prev_X + Step_X
+                Value = Value.Replace("x", "(" & CDec(Next_X) & ")")
                 For j = 1 To Len(Value)
                     ReDim Preserve Test_Formula(j)
                     Test_Formula(j - 1) = Mid$(Value, j, 1)
@@ -240,11 +240,11 @@ Module mdlDrawGraphic
                 Value = Mid$(List.CheckedItems(a), 6)
                 Call Evaluate_Formula(Test_Formula, Formula_Length, Calculate_Value, value_is_invalid)
                 If value_is_invalid = False And Double.IsNaN(Calculate_Value) = False And Double.IsInfinity(Calculate_Value) = False Then
-                    pCalcValue = Calculate_Value
+                    Next_Y = Calculate_Value
 
                     ' A segment is drawn only when both ends evaluated. A NaN end breaks the
                     ' curve, so poles and undefined ranges are not bridged.
-                    If Not (Double.IsNaN(sCalcValue)) Then
+                    If Not (Double.IsNaN(Prev_Y)) Then
                         ' FunctionColor holds five colours, so at most five items may be checked,
                         ' both here and in the legend.
                         pPen.Color = FunctionColor(a)
@@ -252,11 +252,11 @@ Module mdlDrawGraphic
 
                         ' Screen x is the axis position plus the scaled value. Screen y subtracts
                         ' because screen y grows downward.
-                        fb = aTrans + Comma_X + pValue / (X_Max - X_Min) * (140 - aTrans - bTrans)
-                        ff = aTrans + Comma_X + sValue / (X_Max - X_Min) * (140 - aTrans - bTrans)
+                        fb = aTrans + Origin_X + Prev_X / (X_Max - X_Min) * (140 - aTrans - bTrans)
+                        ff = aTrans + Origin_X + Next_X / (X_Max - X_Min) * (140 - aTrans - bTrans)
 
-                        fa = cTrans + Comma_Y - sCalcValue / (Y_Max - Y_Min) * (100 - cTrans - dTrans)
-                        fc = cTrans + Comma_Y - pCalcValue / (Y_Max - Y_Min) * (100 - cTrans - dTrans)
+                        fa = cTrans + Origin_Y - Prev_Y / (Y_Max - Y_Min) * (100 - cTrans - dTrans)
+                        fc = cTrans + Origin_Y - Next_Y / (Y_Max - Y_Min) * (100 - cTrans - dTrans)
 
                         If ff <= (140 - bTrans) And fa >= cTrans And fa <= 100 - dTrans And fc >= cTrans And fc <= (100 - dTrans) Then
                             g.DrawLine(pPen, fb, fa, ff, fc)
@@ -298,43 +298,43 @@ Module mdlDrawGraphic
 
                     End If
                 Else
-                    pCalcValue = Single.NaN
+                    Next_Y = Single.NaN
                 End If
                 ' The next step starts where this one ended.
-                pValue = sValue
-                sCalcValue = pCalcValue
+                Prev_X = Next_X
+                Prev_Y = Next_Y
 
             Next
 
         Next
 
         If StandardSettings.Legend = True Then
-            BackColor.Color = StandardSettings.GraphBackColor
+            pBrush.Color = StandardSettings.GraphBackColor
             pPen.Color = Color.Black
             pPen.Width = 0.1
 
             ' The legend box sits 33 units inside the right plot edge and is 5.5 units tall per
             ' checked formula.
-            g.FillRectangle(BackColor, 140 - bTrans - 33, cTrans + 3, 32, (List.CheckedItems.Count * 5.5F))
+            g.FillRectangle(pBrush, 140 - bTrans - 33, cTrans + 3, 32, (List.CheckedItems.Count * 5.5F))
             g.DrawRectangle(pPen, 140 - bTrans - 33, cTrans + 3, 32, (List.CheckedItems.Count * 5.5F))
-            BackColor.Color = Color.Black
+            pBrush.Color = Color.Black
             For i = 0 To List.CheckedItems.Count - 1
                 pPen.Color = FunctionColor(i)
                 pPen.Width = 0.6
                 g.DrawLine(pPen, 140 - bTrans - 32, cTrans + 1 + (i + 1) * 5, 140 - bTrans - 26, cTrans + 1 + (i + 1) * 5)
 
-                Ephemeral = CStr(List.CheckedItems(i))
+                Legend_Text = CStr(List.CheckedItems(i))
 
-                Dim ephStringSize = g.MeasureString(Ephemeral, Form)
+                Dim Legend_Size = g.MeasureString(Legend_Text, Label_Font)
 
-                If (ephStringSize.Width) > 25 Then
+                If (Legend_Size.Width) > 25 Then
                     ' This finds the first prefix whose text plus "..." is wider than 25 units,
                     ' then keeps one character less.
                     For k = 0 To CStr(List.CheckedItems(i)).Length - 1
-                        Ephemeral = CStr(List.CheckedItems(i)).Substring(0, k) + "..."
-                        ephStringSize = g.MeasureString(Ephemeral, Form)
-                        If (ephStringSize.Width) > 25 Then
-                            Ephemeral = CStr(List.CheckedItems(i)).Substring(0, k - 1) + "..."
+                        Legend_Text = CStr(List.CheckedItems(i)).Substring(0, k) + "..."
+                        Legend_Size = g.MeasureString(Legend_Text, Label_Font)
+                        If (Legend_Size.Width) > 25 Then
+                            Legend_Text = CStr(List.CheckedItems(i)).Substring(0, k - 1) + "..."
                             Exit For
                         End If
                     Next
@@ -343,9 +343,9 @@ Module mdlDrawGraphic
                 Language = StandardSettings.Language
                 ' Legend text is drawn only for the languages English and Deutsch.
                 If Language = "English" Then
-                    g.DrawString(Ephemeral, Form, BackColor, 140 - bTrans - 25, cTrans - 1.25 + (i + 1) * 5)
+                    g.DrawString(Legend_Text, Label_Font, pBrush, 140 - bTrans - 25, cTrans - 1.25 + (i + 1) * 5)
                 ElseIf Language = "Deutsch" Then
-                    g.DrawString(Ephemeral, Form, BackColor, 140 - bTrans - 25, cTrans - 1.25 + (i + 1) * 5)
+                    g.DrawString(Legend_Text, Label_Font, pBrush, 140 - bTrans - 25, cTrans - 1.25 + (i + 1) * 5)
                 End If
             Next
 
@@ -355,15 +355,15 @@ Module mdlDrawGraphic
         ' RootX.
         If Double.IsNaN(RootX(0)) = False Then
             For i = 0 To RootX.GetUpperBound(0)
-                fb = aTrans + Comma_X + ((RootX(i) / (X_Max - X_Min)) * (140 - aTrans - bTrans))
-                ff = cTrans + Comma_Y - ((RootY(i)) / (Y_Max - Y_Min)) * (100 - cTrans - dTrans)
+                fb = aTrans + Origin_X + ((RootX(i) / (X_Max - X_Min)) * (140 - aTrans - bTrans))
+                ff = cTrans + Origin_Y - ((RootY(i)) / (Y_Max - Y_Min)) * (100 - cTrans - dTrans)
                 ' Only the vertical position is checked. The circle has a radius of 1.5.
                 If ff >= cTrans And ff <= (100 - dTrans) Then
                     pPen.Color = Color.Black
                     pPen.Width = 0.6
                     g.DrawEllipse(pPen, fb - 1.5F, ff - 1.5F, 3, 3)
 
-                    BackColor.Color = StandardSettings.GraphBackColor
+                    pBrush.Color = StandardSettings.GraphBackColor
                     pPen.Width = 0.1
 
                     ' The 17 x 10 label box goes 12 units above the point when that stays on the
@@ -372,40 +372,40 @@ Module mdlDrawGraphic
                         If fb + 17 <= (140) Then
                             ' The brush first takes the background colour to blank the box, then
                             ' black for the text. The next point sets it back.
-                            g.FillRectangle(BackColor, fb, ff - 12, 17, 10)
+                            g.FillRectangle(pBrush, fb, ff - 12, 17, 10)
                             g.DrawRectangle(pPen, fb, ff - 12, 17, 10)
                             ff = ff - 12
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(RootX(i), "0.00"), Form, BackColor, fb, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(RootX(i), "0.00"), Label_Font, pBrush, fb, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(RootY(i), "0.00"), Form, BackColor, fb, ff)
+                            g.DrawString("y = " & Format(RootY(i), "0.00"), Label_Font, pBrush, fb, ff)
                         Else
                             ' 123 is 140 - 17, so the box ends at the canvas's right edge.
-                            g.FillRectangle(BackColor, 123, ff - 12, 17, 10)
+                            g.FillRectangle(pBrush, 123, ff - 12, 17, 10)
                             g.DrawRectangle(pPen, 123, ff - 12, 17, 10)
                             ff = ff - 12
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(RootX(i), "0.00"), Form, BackColor, 123, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(RootX(i), "0.00"), Label_Font, pBrush, 123, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(RootY(i), "0.00"), Form, BackColor, 123, ff)
+                            g.DrawString("y = " & Format(RootY(i), "0.00"), Label_Font, pBrush, 123, ff)
                         End If
                     Else
                         If (fb + 17) <= (140) Then
-                            g.FillRectangle(BackColor, fb, ff + 2, 17, 10)
+                            g.FillRectangle(pBrush, fb, ff + 2, 17, 10)
                             g.DrawRectangle(pPen, fb, ff + 2, 17, 10)
                             ff = ff + 2
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(RootX(i), "0.00"), Form, BackColor, fb, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(RootX(i), "0.00"), Label_Font, pBrush, fb, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(RootY(i), "0.00"), Form, BackColor, fb, ff)
+                            g.DrawString("y = " & Format(RootY(i), "0.00"), Label_Font, pBrush, fb, ff)
                         Else
-                            g.FillRectangle(BackColor, 123, ff + 2, 17, 10)
+                            g.FillRectangle(pBrush, 123, ff + 2, 17, 10)
                             g.DrawRectangle(pPen, 123, ff + 2, 17, 10)
                             ff = ff + 2
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(RootX(i), "0.00"), Form, BackColor, 123, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(RootX(i), "0.00"), Label_Font, pBrush, 123, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(RootY(i), "0.00"), Form, BackColor, 123, ff)
+                            g.DrawString("y = " & Format(RootY(i), "0.00"), Label_Font, pBrush, 123, ff)
                         End If
                     End If
 
@@ -418,51 +418,51 @@ Module mdlDrawGraphic
         ' This works the same as for roots, using ExtremaX and ExtremaY at matching indices.
         If Double.IsNaN(ExtremaX(0)) = False Then
             For i = 0 To ExtremaX.GetUpperBound(0)
-                fb = aTrans + Comma_X + ((ExtremaX(i) / (X_Max - X_Min)) * (140 - aTrans - bTrans))
-                ff = cTrans + Comma_Y - ((ExtremaY(i)) / (Y_Max - Y_Min)) * (100 - cTrans - dTrans)
+                fb = aTrans + Origin_X + ((ExtremaX(i) / (X_Max - X_Min)) * (140 - aTrans - bTrans))
+                ff = cTrans + Origin_Y - ((ExtremaY(i)) / (Y_Max - Y_Min)) * (100 - cTrans - dTrans)
                 If ff >= cTrans And ff <= (100 - dTrans) Then
                     pPen.Color = Color.Black
                     pPen.Width = 0.6
                     g.DrawEllipse(pPen, fb - 1.5F, ff - 1.5F, 3, 3)
 
-                    BackColor.Color = StandardSettings.GraphBackColor
+                    pBrush.Color = StandardSettings.GraphBackColor
                     pPen.Width = 0.1
 
                     If ff - 12 >= 0 Then
                         If (fb + 17) <= (140) Then
-                            g.FillRectangle(BackColor, fb, ff - 12, 17, 10)
+                            g.FillRectangle(pBrush, fb, ff - 12, 17, 10)
                             g.DrawRectangle(pPen, fb, ff - 12, 17, 10)
                             ff = ff - 12
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Form, BackColor, fb, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Label_Font, pBrush, fb, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Form, BackColor, fb, ff)
+                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Label_Font, pBrush, fb, ff)
                         Else
-                            g.FillRectangle(BackColor, 123, ff - 12, 17, 10)
+                            g.FillRectangle(pBrush, 123, ff - 12, 17, 10)
                             g.DrawRectangle(pPen, 123, ff - 12, 17, 10)
                             ff = ff - 12
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Form, BackColor, 123, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Label_Font, pBrush, 123, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Form, BackColor, 123, ff)
+                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Label_Font, pBrush, 123, ff)
                         End If
                     Else
                         If (fb + 17) <= (140) Then
-                            g.FillRectangle(BackColor, fb, ff + 2, 17, 10)
+                            g.FillRectangle(pBrush, fb, ff + 2, 17, 10)
                             g.DrawRectangle(pPen, fb, ff + 2, 17, 10)
                             ff = ff + 2
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Form, BackColor, fb, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Label_Font, pBrush, fb, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Form, BackColor, fb, ff)
+                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Label_Font, pBrush, fb, ff)
                         Else
-                            g.FillRectangle(BackColor, 123, ff + 2, 17, 10)
+                            g.FillRectangle(pBrush, 123, ff + 2, 17, 10)
                             g.DrawRectangle(pPen, 123, ff + 2, 17, 10)
                             ff = ff + 2
-                            BackColor.Color = Color.Black
-                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Form, BackColor, 123, ff)
+                            pBrush.Color = Color.Black
+                            g.DrawString("x = " & Format(ExtremaX(i), "0.00"), Label_Font, pBrush, 123, ff)
                             ff += 5
-                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Form, BackColor, 123, ff)
+                            g.DrawString("y = " & Format(ExtremaY(i), "0.00"), Label_Font, pBrush, 123, ff)
                         End If
                     End If
 
@@ -473,7 +473,7 @@ Module mdlDrawGraphic
 
         g.Dispose()
         pPen.Dispose()
-        Form.Dispose()
-        BackColor.Dispose()
+        Label_Font.Dispose()
+        pBrush.Dispose()
     End Sub
 End Module
