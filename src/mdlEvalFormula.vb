@@ -130,7 +130,7 @@ Module mdlEvalFormula
                 'Anschließend wird aus dem Ergebnis zur weiteren Auswertung wieder
                 'ein String
                 'Aufruf von String in Vector Tauschen
-                Vector_Swap(Temp, Vec_1)
+                Vector_Copy(Temp, Vec_1)
 
                 ' CStr uses the current culture, matching the decimal separator the tokenizer
                 ' accepts, so CDbl can read the value back.
@@ -168,7 +168,7 @@ Module mdlEvalFormula
         Dim v As Integer
         Dim z As Integer
 
-        Vector_Swap(VecInp, Vec_Operatoren)
+        Vector_Copy(VecInp, Vec_Operatoren)
 
         v = 0
         z = 0
@@ -256,7 +256,7 @@ Module mdlEvalFormula
         '#################################################################################################
         'Die restlichen Rechenoperationen 
         '********************************************************************************************
-        Vector_Swap(Vec_Operatoren, VecInp)
+        Vector_Copy(Vec_Operatoren, VecInp)
         v = 0
         z = 0
         Do Until VecInp(v) = ""
@@ -277,7 +277,7 @@ Module mdlEvalFormula
         ReDim Preserve Vec_Operatoren(z)
         Vec_Operatoren(z) = ""
 
-        Vector_Swap(Vec_Operatoren, VecInp)
+        Vector_Copy(Vec_Operatoren, VecInp)
         v = 0
         z = 0
         Do Until VecInp(v) = ""
@@ -302,7 +302,7 @@ Module mdlEvalFormula
 
         ReDim Preserve Vec_Operatoren(z)
         Vec_Operatoren(z) = ""
-        Vector_Swap(Vec_Operatoren, VecInp)
+        Vector_Copy(Vec_Operatoren, VecInp)
         v = 0
         z = 0
 
@@ -340,7 +340,7 @@ Module mdlEvalFormula
         Loop
         ReDim Preserve Vec_Operatoren(z)
         Vec_Operatoren(z) = ""
-        Vector_Swap(Vec_Operatoren, VecInp)
+        Vector_Copy(Vec_Operatoren, VecInp)
         v = 0
         z = 0
 
@@ -369,7 +369,7 @@ Module mdlEvalFormula
         Loop
         ReDim Preserve Vec_Operatoren(z)
         Vec_Operatoren(z) = ""
-        Vector_Swap(Vec_Operatoren, VecInp)
+        Vector_Copy(Vec_Operatoren, VecInp)
         v = 0
         z = 0
         Do Until VecInp(v) = ""
@@ -392,7 +392,7 @@ Module mdlEvalFormula
 
         ReDim Preserve Vec_Operatoren(z)
         Vec_Operatoren(z) = ""
-        Vector_Swap(Vec_Operatoren, VecInp)
+        Vector_Copy(Vec_Operatoren, VecInp)
 
         ' After all passes only one value should remain at the start of the vector.
         Result = CDbl(Vec_Operatoren(0))
@@ -400,19 +400,19 @@ Module mdlEvalFormula
     End Sub
 
     ''' <summary>
-    ''' Copies Temp up to its first "" or Nothing into Swap, sized to fit exactly, and adds a
-    ''' closing "". Temp must contain such a terminator.
+    ''' Copies Source up to its first "" or Nothing into Target, sized to fit exactly, and adds a
+    ''' closing "". Source must contain such a terminator.
     ''' </summary>
-    Public Sub Vector_Swap(ByVal Temp() As String, ByRef Swap() As String)
+    Public Sub Vector_Copy(ByVal Source() As String, ByRef Target() As String)
         Dim T As Integer
         T = 0
-        Do While Temp(T) <> ""
-            ReDim Preserve Swap(T)
-            Swap(T) = Temp(T)
+        Do While Source(T) <> ""
+            ReDim Preserve Target(T)
+            Target(T) = Source(T)
             T = T + 1
         Loop
-        ReDim Preserve Swap(T)
-        Swap(T) = ""
+        ReDim Preserve Target(T)
+        Target(T) = ""
     End Sub
 
 End Module
