@@ -1,7 +1,6 @@
 Public Class frmGraphicTools
     Private Sub frmGraphicTools_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim strLanguage As String = StandardSettings.Language
-        Select Case strLanguage
+        Select Case StandardSettings.Language
             Case "English"
                 Me.Text = "Graphic Tools"
                 rdbRoots.Text = "Roots"

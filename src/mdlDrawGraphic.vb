@@ -33,8 +33,6 @@ Module mdlDrawGraphic
 
         Dim Prev_X, Prev_Y, Next_X, Next_Y, fb, ff, fa, fc As Single
 
-        Dim Language As String
-
         pPen = New Pen(Color.Black, 0.1)
         Label_Font = New Font("Microsoft Sans Serif", 2.5)
         pBrush = New SolidBrush(Color.Black)
@@ -340,11 +338,10 @@ Module mdlDrawGraphic
                     Next
                 End If
 
-                Language = StandardSettings.Language
                 ' Legend text is drawn only for the languages English and Deutsch.
-                If Language = "English" Then
+                If StandardSettings.Language = "English" Then
                     g.DrawString(Legend_Text, Label_Font, pBrush, 140 - bTrans - 25, cTrans - 1.25 + (i + 1) * 5)
-                ElseIf Language = "Deutsch" Then
+                ElseIf StandardSettings.Language = "Deutsch" Then
                     g.DrawString(Legend_Text, Label_Font, pBrush, 140 - bTrans - 25, cTrans - 1.25 + (i + 1) * 5)
                 End If
             Next
